@@ -247,6 +247,7 @@ Public Class Form1
 
             '------------------------------------------------
             Update_Status("Adding Pathfinding directory...")
+            System.IO.Directory.CreateDirectory(Map_Directory & "\Pathfinding")
 
             Update_Status(vbCrLf + "Done.")
             UI_on()
@@ -474,10 +475,10 @@ Public Class Form1
             US_active_string = US_active_string + "AIStrategicArea.addAllowedVehicleGroup AmphibiusVehicles" & vbCrLf
             US_active_string = US_active_string + "AIStrategicArea.addAllowedVehicleGroup seaVehicles" & vbCrLf
 
-            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Infantry " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
-            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Tank " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
-            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Car " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
-            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Amphibius " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
+            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Infantry " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
+            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Tank " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
+            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Car " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
+            US_active_string = US_active_string & "AIStrategicArea.setOrderPosition Amphibius " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
             ' Side 1 marks US areas; the NVA block uses 2.
             US_active_string = US_active_string & "aiStrategicArea.setSide 1" + vbCrLf
             US_active_string = US_active_string & "aiStrategicArea.setTakeable 1 0" + vbCrLf
@@ -523,10 +524,10 @@ Public Class Form1
             final_string = final_string + "AIStrategicArea.addAllowedVehicleGroup AmphibiusVehicles" & vbCrLf
             final_string = final_string + "AIStrategicArea.addAllowedVehicleGroup seaVehicles" & vbCrLf
 
-            final_string = final_string & "AIStrategicArea.setOrderPosition Infantry " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
-            final_string = final_string & "AIStrategicArea.setOrderPosition Tank " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
-            final_string = final_string & "AIStrategicArea.setOrderPosition Car " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
-            final_string = final_string & "AIStrategicArea.setOrderPosition Amphibius " + a_flag.X.ToString + "/" + a_flag.Y.ToString + vbCrLf
+            final_string = final_string & "AIStrategicArea.setOrderPosition Infantry " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
+            final_string = final_string & "AIStrategicArea.setOrderPosition Tank " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
+            final_string = final_string & "AIStrategicArea.setOrderPosition Car " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
+            final_string = final_string & "AIStrategicArea.setOrderPosition Amphibius " + a_flag.X.ToString + "/" + a_flag.Z.ToString + vbCrLf
             final_string = final_string & "aiStrategicArea.setSide 2" + vbCrLf
             final_string = final_string & "aiStrategicArea.setTakeable 1 0" + vbCrLf
             final_string = final_string & "aiStrategicArea.vehicleSearchRadius 150.0" + vbCrLf
