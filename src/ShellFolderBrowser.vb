@@ -7,30 +7,11 @@ Namespace CP.Windows.Forms
     ''' </summary>
     Public Class ShellFolderBrowser
 
-        Private m_Title As String = ""
+        Public Title As String = ""
+        ' Kept as given; the system's dialog takes no flags.
+        Public BrowseFlags As Integer = 0
+
         Private m_FolderPath As String = ""
-        Private m_BrowseFlags As Integer = 0
-
-        Public Property Title() As String
-            Get
-                Return m_Title
-            End Get
-            Set(ByVal Value As String)
-                m_Title = Value
-            End Set
-        End Property
-
-        ''' <summary>
-        ''' Kept as given; the system's dialog takes no flags.
-        ''' </summary>
-        Public Property BrowseFlags() As Integer
-            Get
-                Return m_BrowseFlags
-            End Get
-            Set(ByVal Value As Integer)
-                m_BrowseFlags = Value
-            End Set
-        End Property
 
         Public ReadOnly Property FolderPath() As String
             Get
@@ -43,16 +24,10 @@ Namespace CP.Windows.Forms
         ''' </summary>
         Public Function ShowDialog(ByVal owner As IWin32Window) As Boolean
             Dim dialog As New FolderBrowserDialog
-            dialog.Description = m_Title
-            Try
-                If dialog.ShowDialog(owner) = DialogResult.OK Then
-                    m_FolderPath = dialog.SelectedPath.Replace(System.IO.Path.DirectorySeparatorChar, "\"c)
-                    Return True
-                End If
-                Return False
-            Finally
-                dialog.Dispose()
-            End Try
+            dialog.Description = Title
+            If dialog.ShowDialog(owner) <> DialogResult.OK Then Return False
+            m_FolderPath = dialog.SelectedPath.Replace(System.IO.Path.DirectorySeparatorChar, "\"c)
+            Return True
         End Function
 
     End Class
