@@ -225,7 +225,11 @@ Public Class Form1
             '---------------------------------------------
             Update_Status("Reading flag points...")
             ' The readers fill form-level queues that the writers after them empty, so each Write
-            ' has to follow its Read.
+            ' has to follow its Read. A run that failed midway leaves entries behind, so they are
+            ' emptied here first.
+            For Each q As Queue In New Queue() {Spawn_Flag_US, Spawn_Flag_NVA, StrategicNeighbours, Spawn_Tank, Spawn_Infantry, Spawn_Boat, Spawn_LandingCraft, Spawn_Car, Spawn_Heli, Spawn_Amphibius}
+                q.Clear()
+            Next
             Read_Spawn_Flags(Map_Directory)
 
             Update_Status("Creating strategic areas...")
@@ -621,6 +625,7 @@ Public Class Form1
                         Case 7
                             Spawn_Heli.Enqueue(sv)
                     End Select
+                    f.Dispose()
 
             End Select
             pos0 = data.IndexOf("Object.create", pos0 + 13) 'Position of object.create
