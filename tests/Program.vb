@@ -19,14 +19,14 @@ Module Program
         Answerer.Interval = 100
         Answerer.Start()
 
-        Run("J1 start", AddressOf Start_Test)
-        Run("J2 navigate", AddressOf Navigate_Test)
-        Run("J3 browse for the map", AddressOf Browse_Test)
-        Run("J4 process the map", AddressOf Process_Test)
-        Run("J4 error path", AddressOf Process_Error_Test)
-        Run("J5 name an unknown spawner", AddressOf Unknown_Spawner_Test)
-        Run("J6 remove debugging", AddressOf Remove_Debugging_Test)
-        Run("J7 advanced tweaker", AddressOf Tweaker_Test)
+        Run("start", AddressOf Start_Test)
+        Run("navigate", AddressOf Navigate_Test)
+        Run("browse for the map", AddressOf Browse_Test)
+        Run("process the map", AddressOf Process_Test)
+        Run("process a folder that is no map", AddressOf Process_Error_Test)
+        Run("name an unknown spawner", AddressOf Unknown_Spawner_Test)
+        Run("remove debugging", AddressOf Remove_Debugging_Test)
+        Run("advanced tweaker", AddressOf Tweaker_Test)
 
         Directory.Delete(Path.Combine(Path.GetTempPath(), "bfvtest" & Process.GetCurrentProcess().Id), True)
         Console.WriteLine(Passed & " passed, " & Failed & " failed")
