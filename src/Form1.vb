@@ -30,7 +30,7 @@ Public Class Form1
     Private Class NullWindow
         Implements IWin32Window
 
-        Private Shared soleInstance As Object = New NullWindow()
+        Private Shared soleInstance As IWin32Window = New NullWindow()
 
         Private Sub New()
         End Sub
@@ -43,7 +43,7 @@ Public Class Form1
 
         Public Shared ReadOnly Property Window() As IWin32Window
             Get
-                Return CType(soleInstance, IWin32Window)
+                Return soleInstance
             End Get
         End Property
     End Class
