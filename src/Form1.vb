@@ -358,9 +358,7 @@ Public Class Form1
             sf.X = CInt(t(0))
             sf.Y = CInt(t(1))
             sf.Z = CInt(t(2))
-            Dim MsgBoxResult As MsgBoxResult
-            MsgBoxResult = MsgBox("Is this Flag a US Flag?" + vbCrLf + sf.Name, MsgBoxStyle.YesNo)
-            If MsgBoxResult = Microsoft.VisualBasic.MsgBoxResult.Yes Then
+            If MsgBox("Is this Flag a US Flag?" + vbCrLf + sf.Name, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Spawn_Flag_US.Enqueue(sf)
             Else
                 Spawn_Flag_NVA.Enqueue(sf)
@@ -436,7 +434,6 @@ Public Class Form1
         Dim a_flag As Spawn_Flag
 
         Dim nva_area_string As String
-        Dim us_area_string As String
         Dim final_string As String
 
         Dim US_active_string As String
